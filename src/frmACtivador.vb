@@ -250,7 +250,7 @@ Public Class frmACtivador
 
         Try
             'Comprobamos si hay conexión a Internet
-            wsActivar.Url = "http://203.0.113.10:45535/wsActivar.asmx"
+            wsActivar.Url = My.Settings.apActivador_srvActivar_srvActivar
             wsActivar.Timeout = System.Int32.MaxValue
 
             wsActivar.Discover()
@@ -258,7 +258,7 @@ Public Class frmACtivador
         Catch ex As Exception
 
             Try
-                wsActivar.Url = "http://203.0.113.10:45535/wsActivar.asmx"
+                wsActivar.Url = My.Settings.apActivador_srvActivar_srvActivar
                 wsActivar.Discover()
 
 

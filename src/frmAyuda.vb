@@ -1,0 +1,4 @@
+Public Class frmAyuda
+    Inherits System.Windows.Forms.Form
+
+End Class
