@@ -10,6 +10,9 @@ Module Arnes
 
     <STAThread()>
     Sub Main(ByVal acciones As String())
+        ' Mono's painting can fail while the activator's connecting thread moves its controls: it is
+        ' printed, and the form goes on as it does on Windows.
+        AddHandler Application.ThreadException, Sub(origen, e) Console.WriteLine("Excepción: " & e.Exception.Message)
         Dim guion As New Thread(Sub() Seguir(acciones)) With {.IsBackground = True}
         guion.Start()
         GetType(apActivador.frmACtivador).Assembly.EntryPoint.Invoke(Nothing, New Object() {New String() {}})
