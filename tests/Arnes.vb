@@ -10,8 +10,8 @@ Module Arnes
 
     <STAThread()>
     Sub Main(ByVal acciones As String())
-        ' Mono's painting can fail while the activator's connecting thread moves its controls: it is
-        ' printed, and the form goes on as it does on Windows.
+        ' Mono's painting can fail while the activator's connecting thread changes its controls: the
+        ' failure is printed, and the form goes on.
         AddHandler Application.ThreadException, Sub(origen, e) Console.WriteLine("Excepción: " & e.Exception.Message)
         Dim guion As New Thread(Sub() Seguir(acciones)) With {.IsBackground = True}
         guion.Start()
@@ -57,7 +57,7 @@ Module Arnes
         control.GetType().GetMethod(metodo, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(control, New Object() {e})
     End Sub
 
-    ' Waits until no dialog has been open for two seconds, answering each one that opens.
+    ' Waits until two seconds pass without a new dialog, answering each one that opens.
     Private Sub Calmar()
         Dim quieto As Integer = 0
         Do While quieto < 20
