@@ -12,7 +12,7 @@ Public Class frmACtivador
     Private bolLogin As Boolean = False
 
     Dim rgOPCIONES As RegistryKey, rgAPP As RegistryKey
-    Private strEjectuable As String = ""
+    Private strEjecutable As String = ""
     Private Sub frmActivador_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim fileInfo As New System.IO.FileInfo(Application.ExecutablePath)
@@ -39,7 +39,7 @@ Public Class frmACtivador
                 For i As Integer = 0 To fi.Length - 1
                     If fi(i).Name.ToString.ToUpper.IndexOf("REMOTO") = -1 Then
                         If fi(i).Name.Split(".")(0).ToUpper <> fileInfo.Name.Split(".")(0).ToUpper Then
-                            strEjectuable = fi(i).FullName
+                            strEjecutable = fi(i).FullName
                             bolEncontrado = True
                             Exit For
                         End If
@@ -76,7 +76,7 @@ Public Class frmACtivador
 
                 If Not bolEncontrado Then
                     'Lo buscamos en el registro
-                    di = New DirectoryInfo(strDameRutaIntalacion("SOFTWARE"))
+                    di = New DirectoryInfo(strDameRutaInstalacion("SOFTWARE"))
                 End If
 
             End If
@@ -174,8 +174,8 @@ Public Class frmACtivador
     End Sub
     Private Sub btnCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancelar.Click
 
-        If IO.File.Exists(strEjectuable) Then
-            Shell(strEjectuable)
+        If IO.File.Exists(strEjecutable) Then
+            Shell(strEjecutable)
         End If
         GC.Collect()
 
@@ -329,7 +329,7 @@ Public Class frmACtivador
 
     End Function
   
-    Public Function strDameRutaIntalacion(ByVal strPartimosdeLocalMachine As String) As String
+    Public Function strDameRutaInstalacion(ByVal strPartimosdeLocalMachine As String) As String
         Try
 
             ' Aquí lo buscamos en el Registro de WINDWOS: 
@@ -349,10 +349,10 @@ Public Class frmACtivador
                 End If
 
                 If Not bolEncontrado Then
-                    strDameRutaIntalacion = Me.strDameRutaIntalacion(strPartimosdeLocalMachine & "\" & subKeyNames(i))
+                    strDameRutaInstalacion = Me.strDameRutaInstalacion(strPartimosdeLocalMachine & "\" & subKeyNames(i))
 
-                    If System.IO.Directory.Exists(strDameRutaIntalacion) Then
-                        Return strDameRutaIntalacion
+                    If System.IO.Directory.Exists(strDameRutaInstalacion) Then
+                        Return strDameRutaInstalacion
                     End If
 
                 End If
