@@ -37,7 +37,7 @@ Public Class frmACtivador
             bolEncontrado = False
             If fi.Length > 0 Then
                 For i As Integer = 0 To fi.Length - 1
-                    If fi(i).Name.ToString.ToUpper.IndexOf("REMOTO") = -1 Then
+                    If fi(i).Name.ToUpper.IndexOf("REMOTO") = -1 Then
                         If fi(i).Name.Split(".")(0).ToUpper <> fileInfo.Name.Split(".")(0).ToUpper Then
                             strEjecutable = fi(i).FullName
                             bolEncontrado = True
@@ -50,12 +50,12 @@ Public Class frmACtivador
 
                 Dim rutas As String() = My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Installer\Folders").GetValueNames
                 For x As Integer = 0 To rutas.Length - 1
-                    If rutas(x).ToString.ToUpper.IndexOf("CYDELIO") <> -1 Then
+                    If rutas(x).ToUpper.IndexOf("CYDELIO") <> -1 Then
                         di = New DirectoryInfo(rutas(x))
                         fi = di.GetFiles("*.exe", SearchOption.AllDirectories)
                         If fi.Length > 0 Then
                             For y As Integer = 0 To fi.Length - 1
-                                If fi(y).Name.ToString.ToUpper.IndexOf("REMOTO") = -1 Then
+                                If fi(y).Name.ToUpper.IndexOf("REMOTO") = -1 Then
                                     If fi(y).Name.Split(".")(0).ToUpper <> fileInfo.Name.Split(".")(0).ToUpper Then
                                         bolEncontrado = True
                                         Exit For
@@ -106,7 +106,7 @@ Public Class frmACtivador
             If fi.Length > 0 Then
                 'Buscamos el que NO sea remoteadmin
                 For i As Integer = 0 To fi.Length - 1
-                    If fi(i).Name.ToString.ToUpper.IndexOf("REMOTO") = -1 AndAlso fi(i).Name.ToString.ToUpper.IndexOf("UN") = -1 Then
+                    If fi(i).Name.ToUpper.IndexOf("REMOTO") = -1 AndAlso fi(i).Name.ToUpper.IndexOf("UN") = -1 Then
                         If fi(i).Name.Split(".")(0).ToUpper <> fileInfo.Name.Split(".")(0).ToUpper Then
                             nombreSoft = FileVersionInfo.GetVersionInfo(fi(i).FullName).ProductName
                             Me.txtVersion.Text = FileVersionInfo.GetVersionInfo(fi(i).FullName).ProductVersion
@@ -202,7 +202,6 @@ Public Class frmACtivador
             btnValidar.Enabled = False
             Application.DoEvents()
             Try
-                Dim numCuenta As Integer = 0
                 Dim strClave As String = "", strPwd1 As String = "", strPwd2 As String = ""
 
                 txtPedido_Validating(txtPedido, Nothing)
@@ -337,7 +336,7 @@ Public Class frmACtivador
             Dim bolEncontrado As Boolean = False
             For i As Integer = 0 To subKeyNames.Length - 1
 
-                If subKeyNames(i).ToString.ToUpper.IndexOf("CYDELIO") <> -1 Then
+                If subKeyNames(i).ToUpper.IndexOf("CYDELIO") <> -1 Then
                     If Not IsNothing(My.Computer.Registry.LocalMachine.OpenSubKey(strPartimosdeLocalMachine & "\" & subKeyNames(i)).GetValue("Inno Setup: App Path")) Then
                         subKeyNames(i) = My.Computer.Registry.LocalMachine.OpenSubKey(strPartimosdeLocalMachine & "\" & subKeyNames(i)).GetValue("Inno Setup: App Path")
                     End If
